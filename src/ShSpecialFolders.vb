@@ -17,7 +17,8 @@ Module ShSpecialFolders
         If result = &H0 Then
             Return ""
         End If
-        Return path
+        ' The buffer comes back at its full length: the path ends at its NUL.
+        Return path.Split(Chr(0))(0)
     End Function
 End Module
 
