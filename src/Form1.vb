@@ -72,7 +72,7 @@ Public Class Form1
 
 
     Private Sub lst_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lst.DoubleClick
-        Dim clipdata As String = lst.SelectedItems(0).SubItems(1).Text
-        Shell("explorer.exe """ & clipdata & """", AppWinStyle.NormalFocus)
+        Dim folderPath As String = lst.SelectedItems(0).SubItems(1).Text
+        Shell("explorer.exe """ & folderPath & """", AppWinStyle.NormalFocus)
     End Sub
 End Class
